@@ -33,19 +33,7 @@ Public Class Main
             ' Case 27 And EditMode is a bitwise And. With EditMode True (-1) the value stays 27,
             ' and with EditMode False it becomes 0, so Esc is only caught while editing.
             Case 27 And EditMode 'User pressed Esc to indicate that rest of terminal screen should be discarded
-                rtbDisplay.SelectionStart = 1
-                rtbDisplay.SelectionLength = (Len(rtbDisplay.Text))
-                rtbDisplay.Select()
-                rtbDisplay.SelectionBackColor = System.Drawing.SystemColors.Window
-                rtbDisplay.SelectionColor = System.Drawing.Color.Black
-                rtbDisplay.DeselectAll()
-                rtbDisplay.SelectionStart = Len(rtbDisplay.Text)
-                EditMode = False
-                lblEditMode.Visible = False
-                ' Clears the edit tracking so the next edit starts at slot 1.
-                AryPtr = 0
-                LineNum = 0
-                LineNumbers = 0
+                ClearEdits()
                 e.Handled = True
             ' The same bitwise rule applies here: Enter is caught only in edit mode. Otherwise it
             ' reaches rtbDisplay_KeyPress and is sent to the module.
@@ -100,6 +88,26 @@ Public Class Main
                 tsbSetTime.PerformClick()
         End Select
     End Sub 'KeyDown
+
+    ''' <summary>
+    ''' Leaves edit mode: the highlight goes back to the normal colours and the edits are forgotten.
+    ''' </summary>
+    Sub ClearEdits()
+        rtbDisplay.SelectionStart = 1
+        rtbDisplay.SelectionLength = (Len(rtbDisplay.Text))
+        rtbDisplay.Select()
+        rtbDisplay.SelectionBackColor = System.Drawing.SystemColors.Window
+        rtbDisplay.SelectionColor = System.Drawing.Color.Black
+        rtbDisplay.DeselectAll()
+        rtbDisplay.SelectionStart = Len(rtbDisplay.Text)
+        EditMode = False
+        lblEditMode.Visible = False
+        ' Clears the edit tracking so the next edit starts at slot 1.
+        AryPtr = 0
+        LineNum = 0
+        LineNumbers = ""
+        Array.Clear(LineContents, 0, LineContents.Length)
+    End Sub 'ClearEdits
 
     Private Sub Main_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim sPort As String
