@@ -15,7 +15,8 @@ Module Globals
     Public Sub SendToWELTEZA(ByVal Text As String)
         Main.ComControl.Write(Text & vbCr)
         Delay(100)
-        WELTEZAResponse = Main.ComControl.ReadExisting()
+        ' Mono's ReadExisting waits for data when none has come, so it is read only when there is some.
+        WELTEZAResponse = If(Main.ComControl.BytesToRead > 0, Main.ComControl.ReadExisting(), "")
     End Sub
 
     ''' <summary>

@@ -311,7 +311,7 @@ errorhandler:
             index = (rtbDisplay.SelectionStart)
             LineNum = rtbDisplay.GetLineFromCharIndex(index)
             ' AryPtr counts distinct edited lines, and LineNumbers records them as "n," entries.
-            If Not LineNumbers.Contains(LineNum) Then
+            If Not ("," & LineNumbers).Contains("," & LineNum & ",") Then
                 AryPtr = AryPtr + 1
                 LineNumbers = LineNumbers & LineNum & ","
             End If
