@@ -92,7 +92,7 @@ Friend Module Harness
 
     ''' <summary>Replaces the first Old in the terminal with New, as typing over it in edit mode does.</summary>
     Sub TypeOver(ByVal M As CysaTix.Main, ByVal Old As String, ByVal NewText As String)
-        Raise(M.rtbDisplay, "OnKeyPress", New KeyPressEventArgs(NewText(0)))
+        Type(M, NewText(0))
         M.rtbDisplay.Select(M.rtbDisplay.Text.IndexOf(Old), Old.Length)
         M.rtbDisplay.SelectedText = NewText
     End Sub

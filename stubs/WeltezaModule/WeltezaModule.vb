@@ -23,7 +23,8 @@ Module WeltezaModule
             If arg = "--running" Then Continue For
             Dim Lines As New SortedDictionary(Of Integer, String)
             For Each Entry In File.ReadAllLines(arg)
-                If Digits(Entry.Trim()) <> "" Then Lines(CInt(Digits(Entry.Trim()))) = Entry.Trim()
+                Dim Number As String = Digits(Entry.Trim())
+                If Number <> "" Then Lines(CInt(Number)) = Entry.Trim()
             Next
             Programs.Add(Lines)
         Next
