@@ -37,15 +37,18 @@ Public Class FileTransfer
             While Not (s Is Nothing Or Cancel)
                 s = read.ReadLine()
                 ' Lines starting with "REM" are not sent.
-                If InStr(s, "REM") <> 1 Then
+                If InStr(s, "REM") <> 1 And Not s Is Nothing Then
                     SendToWELTEZA((s))
                 End If
                 If Cancel Then
+                    read.Close()
+                    TransferFile = False
                     Exit Sub
                 End If
                 ProgressBar.Value += Len(s)
                 My.Application.DoEvents()
             End While
+            read.Close()
         Else
             'Upload file
             TransferFile = True
@@ -66,6 +69,7 @@ Public Class FileTransfer
                 End If
                 My.Application.DoEvents()
                 If Cancel Then
+                    TransferFile = False
                     Exit Sub
                 End If
             End While
@@ -81,6 +85,8 @@ FileTx:
         Dim errDescription As String
         errDescription = Err.Description
         MsgBox("Error " & errDescription & " occured during file download.", MsgBoxStyle.Information, Nothing)
+        If Not read Is Nothing Then read.Close()
+        TransferFile = False
         Cancel = True
         M = Nothing
 End Sub

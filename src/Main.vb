@@ -64,28 +64,30 @@ Public Class Main
                         TransferFile = False
                     End If
                 Else
-                    ' A single edited line is sent with its echo hidden by IgnoreResp, and
-                    ' DataTimer still drains the port.
+                    ' A single edited line is sent with its echo hidden by IgnoreResp while
+                    ' DataTimer still drains the port; the replies after it are shown again.
                     IgnoreResp = True
                     SendToWELTEZA(LineContents(1) & vbCr)
+                    IgnoreResp = False
                 End If
                 ' Runs whether the edits were sent or declined.
                 ClearEdits()
                 e.Handled = True
+            ' A key does nothing while its button is disabled; Mono's PerformClick clicks it anyway.
             Case Keys.F2
-                tsbF2Stop.PerformClick()
+                If tsbF2Stop.Enabled Then tsbF2Stop.PerformClick()
             Case Keys.F3
-                tsbF3List.PerformClick()
+                If tsbF3List.Enabled Then tsbF3List.PerformClick()
             Case Keys.F4
-                tsbF4Pause.PerformClick()
+                If tsbF4Pause.Enabled Then tsbF4Pause.PerformClick()
             Case Keys.F5
                 tsbF5Clear.PerformClick()
             Case Keys.F6
-                tsbF6Reset.PerformClick()
+                If tsbF6Reset.Enabled Then tsbF6Reset.PerformClick()
             Case Keys.F7
-                tsbF7Run.PerformClick()
+                If tsbF7Run.Enabled Then tsbF7Run.PerformClick()
             Case Keys.F8
-                tsbSetTime.PerformClick()
+                If tsbSetTime.Enabled Then tsbSetTime.PerformClick()
         End Select
     End Sub 'KeyDown
 
@@ -127,7 +129,11 @@ Public Class Main
         'Enable Settings Save on program end.
         My.Application.SaveMySettingsOnExit = True
         LastComUsed = My.Settings.LastComUsed
-        If LastComUsed = "" Then
+        If Val(LastComUsed) >= cmbComPorts.Items.Count Then
+            ' No port is listed at the saved index, or none at all: none is selected, and a port
+            ' name can be typed.
+            cmbComPorts.SelectedIndex = -1
+        ElseIf LastComUsed = "" Then
             cmbComPorts.SelectedIndex = 0
         Else
             cmbComPorts.SelectedIndex = Val(My.Settings.LastComUsed)
@@ -208,6 +214,7 @@ Public Class Main
             Else
                 ComControl.Parity = IO.Ports.Parity.Even
             End If
+            ComControl.DataBits = Val(cmbDataBits.Text)
             ComControl.BaudRate = Val(cmbBaudRates.Text)
             ComControl.Open()
             ' TransferFile keeps DataTimer_Tick from reading the port during this exchange.
@@ -259,6 +266,7 @@ Public Class Main
                     tsbSetTime.Enabled = True
                 Else
                     MsgBox("Can not establish communications to WELTEZA module." & vbCrLf & "Install CLR ALL jumper on both posts and try again.", MsgBoxStyle.Critical)
+                    ComControl.Close()
                 End If
             End If
             ' Shows the last reply whether or not the connection succeeded.
@@ -278,6 +286,7 @@ Public Class Main
             tsbF4Pause.Enabled = False
             tsbF6Reset.Enabled = False
             tsbF7Run.Enabled = False
+            tsbSetTime.Enabled = False
             rtbDisplay.Enabled = False
         End If
         Exit Sub
@@ -319,8 +328,10 @@ errorhandler:
             LineContents(AryPtr) = Mid(rtbDisplay.Text, StartPos, 80)
             ' StartPos and EndOfLine are 1-based for Mid. If the line starts at index 40 and the
             ' next line at 60, StartPos is 41 and EndOfLine 61. Mid then takes 20 characters
-            ' including the line break, and the highlight covers the 19 before it.
+            ' including the line break, and the highlight covers the 19 before it. The last line has
+            ' no next line (index -1), so EndOfLine is put where one would start after a line break.
             EndOfLine = rtbDisplay.GetFirstCharIndexFromLine(LineNum + 1) + 1
+            If EndOfLine = 0 Then EndOfLine = Len(rtbDisplay.Text) + 2
             LineContents(AryPtr) = Mid(rtbDisplay.Text, StartPos, EndOfLine - StartPos)
             rtbDisplay.SelectionStart = StartPos - 1
             rtbDisplay.SelectionLength = EndOfLine - StartPos - 1
@@ -348,8 +359,8 @@ errorhandler:
             LastPrm = -1 'found Start Upload radio button, begin populating available prms
             ' Probes Prm 0, 1, 2... until WELTEZAResponse contains "ERROR: PROGRAM ACCESS", so LastPrm
             ' ends on the first missing number. If programs 0 to 2 exist, the error comes at Prm 3
-            ' and the list holds 0, 1, 2. If WELTEZAResponse already holds that text, nothing is sent
-            ' and the list stays empty.
+            ' and the list holds 0, 1, 2. The reply of an earlier probe is cleared first.
+            WELTEZAResponse = ""
             Do Until InStr(WELTEZAResponse, "ERROR: PROGRAM ACCESS") > 0
                 LastPrm = LastPrm + 1 'Increment next prm number
                 SendToWELTEZA("Prm " & LastPrm & vbCrLf)
@@ -430,8 +441,9 @@ errorhandler:
             End If
             If Check_Prms_Again Then
                 TransferFile = True 'User clicked on the UP/Download tab ('DownUPTab') tab, check if any PRMs have been loaded
-                ' This is the same probe as in radUpLoad_CheckedChanged, but counting continues
-                ' from the current Selected_Prm, which is not reset here.
+                ' This is the same probe as in radUpLoad_CheckedChanged, but it starts at Prm 1.
+                Selected_Prm = 0
+                WELTEZAResponse = ""
                 Do Until InStr(WELTEZAResponse, "ERROR: PROGRAM ACCESS") > 0
                     Selected_Prm = Selected_Prm + 1 'Increment next prm number
                     SendToWELTEZA("Prm " & Selected_Prm & vbCrLf)

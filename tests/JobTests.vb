@@ -20,6 +20,8 @@ Public Class JobTests
         End Sub)
         SaveSettings("0", "6", "2", "0")
         RunProgram(Sub(M) Assert.Equal({"38400", "Even", "7"}, {M.cmbBaudRates.Text, M.cmbParity.Text, M.cmbDataBits.Text}))
+        SaveSettings("99", "", "", "")
+        RunProgram(Sub(M) Assert.Equal({-1, 4}, {M.cmbComPorts.SelectedIndex, M.cmbBaudRates.SelectedIndex}))
     End Sub
 
     <Fact>
@@ -46,13 +48,27 @@ Public Class JobTests
             Assert.EndsWith(">", M.rtbDisplay.Text)
             M.cmdConnect.PerformClick()
             Assert.Equal("Connect", M.cmdConnect.Text)
-            Assert.False(M.ComControl.IsOpen Or M.rtbDisplay.Enabled Or M.tsbF2Stop.Enabled Or M.tsbF7Run.Enabled)
+            Assert.False(M.ComControl.IsOpen Or M.rtbDisplay.Enabled Or M.tsbF2Stop.Enabled Or M.tsbF7Run.Enabled Or M.tsbSetTime.Enabled)
+            For Each Key In {Keys.F2, Keys.F3, Keys.F4, Keys.F6, Keys.F7, Keys.F8}
+                Raise(M, "OnKeyDown", New KeyEventArgs(Key))
+            Next
         End Sub)
     End Sub
 
+    ''' <summary>A line where even Stop gets no prompt is closed again.</summary>
     <Fact>
     Sub ConnectToARunningModuleSendsStopOnYesOnly()
         RunProgram(Sub(M)
+            Dim Silent As String = "/tmp/ttySILENT-" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            Using Sink = Process.Start("socat", "PTY,link=" & Silent & ",raw,echo=0 ""SYSTEM:cat >/dev/null""")
+                Threading.SpinWait.SpinUntil(Function() IO.File.Exists(Silent), 30000)
+                Answer("Yes")
+                Answer("OK")
+                M.cmbComPorts.Text = Silent
+                M.cmdConnect.PerformClick()
+                Sink.Kill()
+                Assert.False(M.ComControl.IsOpen)
+            End Using
             Using Line As New ModuleLine("--running", ProgramFile("10 PRINT ""HI""", "20 GOTO 10"))
                 Answer("No")
                 Connect(M, Line)
@@ -71,8 +87,10 @@ Public Class JobTests
         RunProgram(Sub(M)
             Dim Dialog = Answer("OK")
             M.cmbComPorts.Text = "/tmp/no-such-welteza-line"
+            M.cmbDataBits.Text = "7" 'Set on the port before it opens
             M.cmdConnect.PerformClick()
             Assert.False(Dialog.Enabled)
+            Assert.Equal(7, M.ComControl.DataBits)
             Assert.Equal("Connect", M.cmdConnect.Text)
             Assert.False(CysaTix.Globals.Connected)
         End Sub)
@@ -157,6 +175,8 @@ Public Class JobTests
             Raise(M, "OnKeyDown", New KeyEventArgs(Keys.Enter))
             Assert.Contains("10 PRINT ""Z""", Line.Executed())
             Assert.False(M.lblEditMode.Visible Or CysaTix.Globals.EditMode)
+            M.tsbF3List.PerformClick()
+            Assert.True(WaitFor(Function() M.rtbDisplay.Text.Contains("BYTES")))
             Raise(M, "OnKeyDown", New KeyEventArgs(Keys.Up))
             TypeOver(M, """Z""", """W""")
             Raise(M, "OnKeyDown", New KeyEventArgs(Keys.Enter))
@@ -191,16 +211,17 @@ Public Class JobTests
         RunConnected(Sub(M, Line)
             ListForEditing(M)
             TypeOver(M, """A""", """Z""")
+            TypeOver(M, ">", ">40 END")
             Raise(M, "OnKeyDown", New KeyEventArgs(Keys.Escape))
             Pump(300)
             Assert.False(M.lblEditMode.Visible Or CysaTix.Globals.EditMode)
-            Assert.DoesNotContain(Line.Executed(), Function(L) L.Contains("""Z"""))
+            Assert.DoesNotContain(Line.Executed(), Function(L) L.Contains("""Z""") Or L.Contains("40 END"))
         End Sub, ProgramFile(Lines))
     End Sub
 
-    ''' <summary>Clicks the Upload/Download tab.</summary>
-    Private Shared Sub OpenUpDownTab(ByVal M As CysaTix.Main)
-        M.TabControl.SelectedIndex = 1
+    ''' <summary>Clicks a tab: 0 is the terminal, 1 Upload/Download.</summary>
+    Private Shared Sub ClickTab(ByVal M As CysaTix.Main, ByVal Index As Integer)
+        M.TabControl.SelectedIndex = Index
         Raise(M.TabControl, "OnClick", EventArgs.Empty)
     End Sub
 
@@ -208,36 +229,56 @@ Public Class JobTests
     Sub UpDownTabNeedsAConnectionAndListsThePrograms()
         RunProgram(Sub(M)
             Dim Dialog = Answer("OK")
-            OpenUpDownTab(M)
+            ClickTab(M, 1)
             Assert.False(Dialog.Enabled)
             Assert.Equal(0, M.TabControl.SelectedIndex)
         End Sub)
         RunConnected(Sub(M, Line)
-            OpenUpDownTab(M)
+            ClickTab(M, 1)
+            M.radUpLoad.Checked = True
+            Assert.Equal({0, 1, 2}, M.cmbSelectPrm.Items.Cast(Of Integer)())
+            For Visit = 1 To 2
+                ClickTab(M, 0)
+                ClickTab(M, 1)
+                Assert.Equal({0, 1, 2}, M.cmbSelectPrm.Items.Cast(Of Integer)())
+            Next
+            M.radDownLoad.Checked = True
             M.radUpLoad.Checked = True
             Assert.Equal({0, 1, 2}, M.cmbSelectPrm.Items.Cast(Of Integer)())
         End Sub, ProgramFile(Lines), ProgramFile(Lines), ProgramFile(Lines))
     End Sub
 
     <Fact>
-    Sub DownloadSendsTheFileButItsRemLines()
+    Sub DownloadSendsTheFileButItsRemLinesAndStopsOnCancel()
         RunConnected(Sub(M, Line)
-            OpenUpDownTab(M)
+            ClickTab(M, 1)
             M.txtFilename.Text = ProgramFile("REM a test", "10 PRINT ""D""", "20 END")
             M.cmdStartLoad.Enabled = True
             M.cmdStartLoad.PerformClick()
             Assert.Contains("20 END", Line.Executed())
             Assert.DoesNotContain(Line.Executed(), Function(L) L.Contains("REM"))
+            IO.File.WriteAllText(M.txtFilename.Text, "")
             M.tsbF3List.PerformClick()
             Assert.True(WaitFor(Function() M.rtbDisplay.Text.Contains("BYTES")))
             Assert.Contains("10 PRINT ""D""", M.rtbDisplay.Text)
+            M.txtFilename.Text = ProgramFile(Enumerable.Range(1, 50).Select(Function(N) N & " END").ToArray())
+            Dim Clock As New Windows.Forms.Timer With {.Interval = 500, .Enabled = True}
+            AddHandler Clock.Tick, Sub()
+                                       Clock.Stop()
+                                       CysaTix.My.MyProject.Forms.FileTransfer.Cancel_Button.PerformClick()
+                                   End Sub
+            M.cmdStartLoad.PerformClick()
+            Assert.DoesNotContain("50 END", Line.Executed())
+            IO.File.WriteAllText(M.txtFilename.Text, "")
+            M.tsbF3List.PerformClick()
+            Assert.True(WaitFor(Function() M.rtbDisplay.Text.Contains("BYTES")))
         End Sub)
     End Sub
 
     <Fact>
     Sub UploadSavesTheChosenProgram()
         RunConnected(Sub(M, Line)
-            OpenUpDownTab(M)
+            ClickTab(M, 1)
             M.radUpLoad.Checked = True
             M.cmbSelectPrm.SelectedIndex = 1
             M.txtFilename.Text = IO.Path.GetTempFileName()
