@@ -16,13 +16,13 @@ Public Class Main
         Ch = e.KeyValue 'Since Form Keypreview is on, newly entered character is available here.
 
         Select Case Ch
-            ' Arrow keys (codes 37 to 40) switch to edit mode only while connected.
-            Case 37 To 40
+            ' Arrow keys switch to edit mode only while connected.
+            Case Keys.Left To Keys.Down
                 If Connected Then
                     EditMode = True
                     lblEditMode.Visible = True
                 End If
-            Case 46 'Detect Delete key being pressed and enter into edit mode
+            Case Keys.Delete 'Detect Delete key being pressed and enter into edit mode
                 If Not (EditMode) And (Connected) Then
                     EditMode = True
                     lblEditMode.Visible = True
@@ -30,14 +30,14 @@ Public Class Main
                 ' Delete raises no KeyPress, so ChASC is set here. Otherwise a leftover 13 would
                 ' make rtbDisplay_TextChanged skip the deletion.
                 ChASC = Ch
-            ' Case 27 And EditMode is a bitwise And. With EditMode True (-1) the value stays 27,
-            ' and with EditMode False it becomes 0, so Esc is only caught while editing.
-            Case 27 And EditMode 'User pressed Esc to indicate that rest of terminal screen should be discarded
+            ' Keys.Escape And EditMode is a bitwise And. With EditMode True (-1) the value stays
+            ' Keys.Escape, and with EditMode False it becomes 0, so Esc is only caught while editing.
+            Case Keys.Escape And EditMode 'User pressed Esc to indicate that rest of terminal screen should be discarded
                 ClearEdits()
                 e.Handled = True
             ' The same bitwise rule applies here: Enter is caught only in edit mode. Otherwise it
             ' reaches rtbDisplay_KeyPress and is sent to the module.
-            Case 13 And EditMode 'User pressed enter and wants to transfer text to WELTEZA module
+            Case Keys.Enter And EditMode 'User pressed enter and wants to transfer text to WELTEZA module
                 If AryPtr > 1 Then 'Multiple lines have been edited, see if they are ok to change from the user
                     EditedLineNums = ""
                     For X = 1 To AryPtr 'Build a string of line numbers that have been edited
