@@ -10,10 +10,8 @@ Public Class FileTransfer
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        Dim max As String
         Dim s As Object
         Dim read As StreamReader
-        Dim I As Integer
 
         Dim M As Main
         M = Main
@@ -28,8 +26,7 @@ Public Class FileTransfer
             read = New StreamReader(M.txtFilename.Text)
             ' One more than the file's character count; progress adds only line lengths, so it
             ' stays below this maximum.
-            max = (Len(My.Computer.FileSystem.ReadAllText(M.txtFilename.Text)) + 1)
-            ProgressBar.Maximum = CInt(max)
+            ProgressBar.Maximum = Len(My.Computer.FileSystem.ReadAllText(M.txtFilename.Text)) + 1
             ProgressBar.Value = 0
             ProgressBar.Visible = True
             lblUploadStatus.Visible = False
@@ -38,7 +35,7 @@ Public Class FileTransfer
                 s = read.ReadLine()
                 ' Lines starting with "REM" are not sent.
                 If InStr(s, "REM") <> 1 And Not s Is Nothing Then
-                    SendToWELTEZA((s))
+                    SendToWELTEZA(s)
                 End If
                 If Cancel Then
                     read.Close()
@@ -52,7 +49,7 @@ Public Class FileTransfer
         Else
             'Upload file
             TransferFile = True
-            SendToWELTEZA("prm " & CStr(M.cmbSelectPrm.SelectedIndex))
+            SendToWELTEZA("prm " & M.cmbSelectPrm.SelectedIndex)
             M.ComControl.Write("List" & vbCrLf)
             Prompt = False
             WELTEZAResponse = ""
@@ -63,8 +60,7 @@ Public Class FileTransfer
                 WELTEZAResponse = WELTEZAResponse & M.ComControl.ReadExisting
                 lblUploadStatus.Text = "Uploading file ... " & Len(WELTEZAResponse) & "  bytes loaded."
                 ' The reply is complete once a line break followed by ">" has arrived.
-                I = InStr(WELTEZAResponse, vbCrLf & ">")
-                If I > 0 Then
+                If InStr(WELTEZAResponse, vbCrLf & ">") > 0 Then
                     Prompt = True
                 End If
                 My.Application.DoEvents()
@@ -82,9 +78,7 @@ Public Class FileTransfer
         Me.Close()
         Exit Sub
 FileTx:
-        Dim errDescription As String
-        errDescription = Err.Description
-        MsgBox("Error " & errDescription & " occured during file download.", MsgBoxStyle.Information, Nothing)
+        MsgBox("Error " & Err.Description & " occured during file download.", MsgBoxStyle.Information, Nothing)
         If Not read Is Nothing Then read.Close()
         TransferFile = False
         Cancel = True

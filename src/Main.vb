@@ -96,7 +96,7 @@ Public Class Main
     ''' </summary>
     Sub ClearEdits()
         rtbDisplay.SelectionStart = 1
-        rtbDisplay.SelectionLength = (Len(rtbDisplay.Text))
+        rtbDisplay.SelectionLength = Len(rtbDisplay.Text)
         rtbDisplay.Select()
         rtbDisplay.SelectionBackColor = System.Drawing.SystemColors.Window
         rtbDisplay.SelectionColor = System.Drawing.Color.Black
@@ -317,7 +317,7 @@ errorhandler:
             If ChASC = 13 Then
                 Exit Sub
             End If
-            index = (rtbDisplay.SelectionStart)
+            index = rtbDisplay.SelectionStart
             LineNum = rtbDisplay.GetLineFromCharIndex(index)
             ' AryPtr counts distinct edited lines, and LineNumbers records them as "n," entries.
             If Not ("," & LineNumbers).Contains("," & LineNum & ",") Then
@@ -480,7 +480,7 @@ errorhandler:
             tsbF4Pause.BackColor = System.Drawing.Color.Cyan
         Else
             ComControl.Write(Chr(17)) 'XON
-            tsbF4Pause.Tag = ("Pause")
+            tsbF4Pause.Tag = "Pause"
             tsbF4Pause.Image = My.Resources.pause_icon_small_
             tsbF4Pause.Text = "F4 - Pause"
             tsbF4Pause.BackColor = SystemColors.Control
@@ -499,7 +499,7 @@ errorhandler:
         ' Ctrl-C also releases a pause with XON so the module's reply can come through.
         If tsbF4Pause.Tag = "Play" Then
             ComControl.Write(Chr(17)) 'XON
-            tsbF4Pause.Tag = ("Pause")
+            tsbF4Pause.Tag = "Pause"
             tsbF4Pause.Image = My.Resources.pause_icon_small_
             tsbF4Pause.Text = "F4 - Pause"
             tsbF4Pause.BackColor = SystemColors.Control
@@ -521,7 +521,7 @@ errorhandler:
         Dim TimeString As String = ""
         Dim DateString As String = ""
         ' Fields are not zero-padded, so 9:05:07 is sent as Time$="9:5:7".
-        TimeString = "Time$=" & Chr(34) & CInt(TimeOfDay.Hour) & ":" & CInt(TimeOfDay.Minute) & ":" & CInt(TimeOfDay.Second) & Chr(34)
+        TimeString = "Time$=" & Chr(34) & TimeOfDay.Hour & ":" & TimeOfDay.Minute & ":" & TimeOfDay.Second & Chr(34)
         SendToWELTEZA(TimeString)
 
         ' Sends month-day-two-digit year-weekday. DayOfWeek gives 0 for Sunday through 6 for
