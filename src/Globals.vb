@@ -5,7 +5,7 @@ Module Globals
     Public Connected, EditMode, Cancel, TransferFile, IgnoreResp, Check_Prms_Again, TimerFLG, Prompt As Boolean
     Public Ch, LineNumbers, EditedLineNums, LastComUsed As String
     Public WELTEZAResponse As String = ""
-    Public ChASC, AryPtr, LineNum, StartPos, EndOfLine, Selected_Prm, index As Integer
+    Public ChASC, AryPtr, LineNum, StartPos, EndOfLine, ProbedPrm, index As Integer
     Public LineContents(255) As String 'Edited lines, from slot 1
     Public MsgReturn As MsgBoxResult
 

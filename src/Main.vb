@@ -440,17 +440,17 @@ errorhandler:
                 Exit Sub
             End If
             If Check_Prms_Again Then
-                TransferFile = True 'User clicked on the UP/Download tab ('DownUPTab') tab, check if any PRMs have been loaded
+                TransferFile = True 'User clicked on the UP/Download tab ('UpDownTab'), check if any PRMs have been loaded
                 ' This is the same probe as in radUpLoad_CheckedChanged, but it starts at Prm 1.
-                Selected_Prm = 0
+                ProbedPrm = 0
                 WELTEZAResponse = ""
                 Do Until InStr(WELTEZAResponse, "ERROR: PROGRAM ACCESS") > 0
-                    Selected_Prm = Selected_Prm + 1 'Increment next prm number
-                    SendToWELTEZA("Prm " & Selected_Prm & vbCrLf)
+                    ProbedPrm = ProbedPrm + 1 'Increment next prm number
+                    SendToWELTEZA("Prm " & ProbedPrm & vbCrLf)
                     My.Application.DoEvents()
                 Loop
                 Me.cmbSelectPrm.Items.Clear()
-                For P = 0 To Selected_Prm - 1
+                For P = 0 To ProbedPrm - 1
                     Me.cmbSelectPrm.Items.Add(P)
                 Next
                 lblSelectPrm.Visible = True
